@@ -5,6 +5,18 @@ class MainClass
 {
 	public static int x = 0;
 
+	/// <summary>
+	/// Runs Proc1 and Proc2 at the same time on two threads and waits for both.
+	/// </summary>
+	public static void Main() {
+		Thread t1 = new Thread(Proc1);
+		Thread t2 = new Thread(Proc2);
+		t1.Start();
+		t2.Start();
+		t1.Join();
+		t2.Join();
+	}
+
 	public static void Proc1() {
 		Interlocked.Increment(ref x);
 		// Plain read of x; it may already include the other routine's change.
