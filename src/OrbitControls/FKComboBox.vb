@@ -77,7 +77,7 @@ Public Class FKComboBox
             Else
                 myValue = DBNull.Value
             End If
-            Me.Text = CType(myValue, String)
+            Me.Text = myValue.ToString
         End Set
     End Property
 
