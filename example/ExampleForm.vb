@@ -70,7 +70,7 @@ Public Class ExampleForm
         Text = "OrbitControls example"
     End Sub
 
-    Private ReadOnly Property Position() As CurrencyManager
+    Private ReadOnly Property PeopleManager() As CurrencyManager
         Get
             Return CType(BindingContext(peopleView), CurrencyManager)
         End Get
@@ -79,19 +79,19 @@ Public Class ExampleForm
 #Region "Navigation"
 
     Private Sub locateBar_MoveFirstClicked() Handles locateBar.MoveFirstClicked
-        Position.Position = 0
+        PeopleManager.Position = 0
     End Sub
 
     Private Sub locateBar_MovePrevClicked() Handles locateBar.MovePrevClicked
-        Position.Position -= 1
+        PeopleManager.Position -= 1
     End Sub
 
     Private Sub locateBar_MoveNextClicked() Handles locateBar.MoveNextClicked
-        Position.Position += 1
+        PeopleManager.Position += 1
     End Sub
 
     Private Sub locateBar_MoveLastClicked() Handles locateBar.MoveLastClicked
-        Position.Position = Position.Count - 1
+        PeopleManager.Position = PeopleManager.Count - 1
     End Sub
 
 #End Region
@@ -99,12 +99,12 @@ Public Class ExampleForm
 #Region "Editing"
 
     Private Sub manipBar_AddClicked(ByRef Success As Boolean) Handles manipBar.AddClicked
-        Position.AddNew()
+        PeopleManager.AddNew()
     End Sub
 
     Private Sub manipBar_UpdateClicked(ByRef Success As Boolean) Handles manipBar.UpdateAdditionClicked, manipBar.UpdateEditionClicked
-        Position.EndCurrentEdit()
-        Dim row As DataRow = CType(Position.Current, DataRowView).Row
+        PeopleManager.EndCurrentEdit()
+        Dim row As DataRow = CType(PeopleManager.Current, DataRowView).Row
         Dim values As New DataConverter(row)
         For Each column As DataColumn In people.Columns
             Console.WriteLine(column.ColumnName & " = " & values(column.ColumnName))
@@ -117,12 +117,12 @@ Public Class ExampleForm
     ''' undone.
     ''' </summary>
     Private Sub manipBar_CancelClicked(ByRef Success As Boolean) Handles manipBar.CancelAddClicked, manipBar.CancelEditClicked
-        Position.CancelCurrentEdit()
+        PeopleManager.CancelCurrentEdit()
         people.RejectChanges()
     End Sub
 
     Private Sub manipBar_DeleteClicked(ByRef Success As Boolean) Handles manipBar.DeleteClicked
-        Position.RemoveAt(Position.Position)
+        PeopleManager.RemoveAt(PeopleManager.Position)
         people.AcceptChanges()
         manipBar.CurrentState = DataManipBar.StateEnum.Initial
     End Sub
