@@ -118,6 +118,7 @@ Public Class DataGridComboBoxColumn : Inherits DataGridTextBoxColumn
             MyBase.Invalidate()
         End If
         _ColumnComboBox.Hide()
+        RemoveHandler Me.DataGridTableStyle.DataGrid.Scroll, AddressOf HandleScroll
         AddHandler Me.DataGridTableStyle.DataGrid.Scroll, AddressOf HandleScroll
     End Sub
 
@@ -160,6 +161,7 @@ Public Class DataGridComboBoxColumn : Inherits DataGridTextBoxColumn
         c.Visible = True
         c.BringToFront()
         c.Focus()
+        RemoveHandler Me.DataGridTableStyle.DataGrid.Scroll, AddressOf HandleScroll
         AddHandler Me.DataGridTableStyle.DataGrid.Scroll, AddressOf HandleScroll
     End Sub
 

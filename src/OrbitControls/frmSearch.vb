@@ -98,7 +98,14 @@ Public Class frmSearch
         ' LIKE wraps the value for a contains match, e.g. abc becomes %abc%.
         Dim VStr As String = CType(IIf(cboQualifier.Text = "LIKE", "%" & txtValue.Text & "%", txtValue.Text), String)
 
+        ' The name is bracketed, with \ and ] escaped, so spaces and reserved words parse.
+        Dim DColName As String = "[" & DCol.ColumnName.Replace("\", "\\").Replace("]", "\]") & "]"
         Dim DType As String = DCol.DataType.ToString
+        ' LIKE only compares text, so any other column is converted to String and its value quoted.
+        If cboQualifier.Text = "LIKE" AndAlso DCol.DataType IsNot GetType(String) Then
+            DColName = "Convert(" & DColName & ", 'System.String')"
+            DType = GetType(String).ToString
+        End If
         ' Types are matched by full name such as System.String; any other column type throws
         ' below.
         Select Case DType
@@ -106,17 +113,17 @@ Public Class frmSearch
             Case GetType(String).ToString
                 ' Single quotes are doubled for the filter syntax, e.g. O'Brien becomes
                 ' 'O''Brien'.
-                SearchStr = DCol.ColumnName & " " & cboQualifier.Text & " '" & VStr.Replace("'", "''") & "'"
-            Case GetType(Int32).ToString
+                SearchStr = DColName & " " & cboQualifier.Text & " '" & VStr.Replace("'", "''") & "'"
+            Case GetType(Int32).ToString, GetType(Int16).ToString, GetType(Int64).ToString, GetType(Decimal).ToString, GetType(Double).ToString, GetType(Single).ToString
                 ' Numeric and Boolean values go in as typed, so the text must already be a valid
                 ' literal.
-                SearchStr = DCol.ColumnName & " " & cboQualifier.Text & " " & VStr
+                SearchStr = DColName & " " & cboQualifier.Text & " " & VStr
             Case GetType(DateTime).ToString
-                SearchStr = DCol.ColumnName & " " & cboQualifier.Text & " #" & VStr & "#"
+                SearchStr = DColName & " " & cboQualifier.Text & " #" & VStr & "#"
             Case GetType(Byte).ToString
-                SearchStr = DCol.ColumnName & " " & cboQualifier.Text & " " & VStr
+                SearchStr = DColName & " " & cboQualifier.Text & " " & VStr
             Case GetType(Boolean).ToString
-                SearchStr = DCol.ColumnName & " " & cboQualifier.Text & " " & VStr
+                SearchStr = DColName & " " & cboQualifier.Text & " " & VStr
 
             Case Else
                 Throw New Exception("Unknown Data Type in Search Selection")

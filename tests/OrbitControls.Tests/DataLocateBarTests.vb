@@ -27,7 +27,7 @@ Public Class DataLocateBarTests
         Using Host.ShowOnForm(bar)
             Host.AnswerSearch("rdoFilter", "Id", ">", "1")
             Host.ClickButton(bar, "btnSearch")
-            Assert.Equal("Id > 1", view.RowFilter)
+            Assert.Equal("[Id] > 1", view.RowFilter)
             Assert.Equal(2, view.Count)
             Assert.Equal("Reset Search", bar.Controls("btnSearch").Text)
 
@@ -82,8 +82,27 @@ Public Class frmSearchTests
 
             Assert.Equal(frmSearch.ExitCode.OK, dialog.FormExitCode)
             Assert.Equal(frmSearch.SearchTypeEnum.Filter, dialog.SearchType)
-            Assert.Equal("Name LIKE '%O''B%'", dialog.SearchString)
+            Assert.Equal("[Name] LIKE '%O''B%'", dialog.SearchString)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheFilterAppliesForLikeOnNumbersSpacedNamesAndDecimals()
+        Dim table As DataTable = Host.People()
+        table.Columns.Add("Monthly Pay", GetType(Decimal))
+        table.Rows(1)("Monthly Pay") = 1500.5D
+        For Each search As String() In New String()() {New String() {"Id", "LIKE", "2"}, New String() {"Monthly Pay", ">", "1000"}}
+            Using dialog As New frmSearch
+                dialog.FieldDataView = table.DefaultView
+                Host.AnswerSearch("rdoFilter", search(0), search(1), search(2))
+                dialog.ShowDialog()
+
+                Assert.Equal(frmSearch.ExitCode.OK, dialog.FormExitCode)
+                table.DefaultView.RowFilter = dialog.SearchString
+                Assert.Equal("Bruno", table.DefaultView(0)("Name"))
+                Assert.Equal(1, table.DefaultView.Count)
+            End Using
+        Next
     End Sub
 
 End Class
