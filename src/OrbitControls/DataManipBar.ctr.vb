@@ -41,18 +41,18 @@ Public Class DataManipBar
             'Fix the Buttons
             FixButtonAttribute()
             'Do Work if Entering Edit/Add Specific States
-            Dim temp1 As Boolean = False
+            Dim success As Boolean = False
             ' Success starts False here, unlike the button clicks, so the state only moves on if a
             ' handler sets it True.
             Select Case CurState
                 Case StateEnum.Adding
                     'Call the Method
-                    RaiseEvent AddClicked(temp1)
+                    RaiseEvent AddClicked(success)
                 Case StateEnum.Editing
                     'Call the Method
-                    RaiseEvent EditClicked(temp1)
+                    RaiseEvent EditClicked(success)
             End Select
-            setDone(temp1)
+            setDone(success)
         End Set
     End Property
 
@@ -153,45 +153,45 @@ Public Class DataManipBar
     End Sub
 
     Private Sub btnAddUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddUpdate.Click
-        Dim temp1 As Boolean = True
+        Dim success As Boolean = True
         Select Case CurState
             Case StateEnum.Adding
-                RaiseEvent UpdateAdditionClicked(temp1)
+                RaiseEvent UpdateAdditionClicked(success)
                 nextState = StateEnum.Initial
             Case StateEnum.Editing
-                RaiseEvent UpdateEditionClicked(temp1)
+                RaiseEvent UpdateEditionClicked(success)
                 nextState = StateEnum.Initial
             ' Example: from Initial with Success left True, nextState becomes Adding and setDone
             ' switches to Adding, showing Update and Cancel.
             Case StateEnum.Initial
-                RaiseEvent AddClicked(temp1)
+                RaiseEvent AddClicked(success)
                 nextState = StateEnum.Adding
         End Select
         ' nextState is assigned after the event, so setDone has to come last to pick it up.
-        Me.setDone(temp1)
+        Me.setDone(success)
     End Sub
 
     Private Sub btnEditCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditCancel.Click
-        Dim temp As Boolean = True
+        Dim success As Boolean = True
         Select Case CurState
             Case StateEnum.Adding
-                RaiseEvent CancelAddClicked(temp)
+                RaiseEvent CancelAddClicked(success)
                 nextState = StateEnum.Initial
             Case StateEnum.Editing
-                RaiseEvent CancelEditClicked(temp)
+                RaiseEvent CancelEditClicked(success)
                 nextState = StateEnum.Initial
             Case StateEnum.Initial
-                RaiseEvent EditClicked(temp)
+                RaiseEvent EditClicked(success)
                 nextState = StateEnum.Editing
         End Select
-        Me.setDone(temp)
+        Me.setDone(success)
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        Dim temp As Boolean = True
+        Dim success As Boolean = True
         ' Success is not read and setDone is not called, so the bar stays in Editing until the
         ' host changes the state.
-        RaiseEvent DeleteClicked(temp)
+        RaiseEvent DeleteClicked(success)
         nextState = StateEnum.Initial
     End Sub
 
