@@ -41,13 +41,11 @@ Public Class DataLocateBar
                 SearchButtonState = SearchButtonStateEnum.Search
                 Exit Sub
             End If
-            Dim ss1 As String = s.SearchString
-            Dim ss2 As frmSearch.SearchTypeEnum = s.SearchType
             ' Filter mode narrows the bound view with the search expression. The other mode keeps
             ' the view whole and only moves the current position.
-            If (ss2 = frmSearch.SearchTypeEnum.Filter) Then
+            If (s.SearchType = frmSearch.SearchTypeEnum.Filter) Then
                 'filter Based Search
-                BindedDv.RowFilter = ss1
+                BindedDv.RowFilter = s.SearchString
                 ' An expression that matches nothing would leave an empty view, so the filter is
                 ' dropped and the button stays as Search.
                 If (BindedDv.Count = 0) Then
@@ -65,9 +63,6 @@ Public Class DataLocateBar
                 ' Moving to a record needs a primary key, and a table without one raises here
                 ' before any search is made.
                 If PK.Length = 0 Then Throw New Exception("This Form Doesn't Support MoveTo")
-                'Make the search by the first PK Column
-                'We can not Support MoveTo for Multi-Column PKs
-                Dim TempCol As DataColumn = PK(0)
 
                 ' This searches the whole table rather than the bound view, so a match the bound
                 ' view hides ends in the not-found message below.
@@ -84,20 +79,20 @@ Public Class DataLocateBar
 
                 ' Only the first match is used. Rows are compared by reference because the index
                 ' needed is the row's position in the bound view.
-                Dim j As Object = tempDv(0).Row
+                Dim foundRow As DataRow = tempDv(0).Row
                 'Loop through our current View and find the Index of the Corrosponding Record
                 Dim i As Integer
-                Dim lRowIndex As Object = -1
+                Dim rowIndex As Integer = -1
                 For i = 0 To (BindedDv.Count - 1)
-                    If (j Is BindedDv(i).Row) Then
+                    If (foundRow Is BindedDv(i).Row) Then
                         'Found it
-                        lRowIndex = i
+                        rowIndex = i
                         Exit For
                     End If
                 Next
-                If lRowIndex <> -1 Then
+                If rowIndex <> -1 Then
                     'The Record Was Found in the current View
-                    Me.FindForm.BindingContext(Me.BindedDv).Position = lRowIndex
+                    Me.FindForm.BindingContext(Me.BindedDv).Position = rowIndex
                     btnSearch.Text = "Reset Search"
                     SearchButtonState = SearchButtonStateEnum.ResetSearch
                 Else
