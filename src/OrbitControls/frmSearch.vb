@@ -96,7 +96,7 @@ Public Class frmSearch
             Exit Sub
         End If
         ' LIKE wraps the value for a contains match, e.g. abc becomes %abc%.
-        Dim VStr As String = CType(IIf(cboQualifier.Text = "LIKE", "%" & txtValue.Text & "%", txtValue.Text), String)
+        Dim VStr As String = If(cboQualifier.Text = "LIKE", "%" & txtValue.Text & "%", txtValue.Text)
 
         ' The name is bracketed, with \ and ] escaped, so spaces and reserved words parse.
         Dim DColName As String = "[" & DCol.ColumnName.Replace("\", "\\").Replace("]", "\]") & "]"
@@ -152,11 +152,11 @@ Public Class frmSearch
     Private Sub rdoFilter_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoFilter.CheckedChanged
         ' Both handlers read only rdoFilter, so the result is the same whichever of the pair
         ' raises the event.
-        SearchType = CType(IIf(rdoFilter.Checked, SearchTypeEnum.Filter, SearchTypeEnum.MoveTo), Integer)
+        SearchType = If(rdoFilter.Checked, SearchTypeEnum.Filter, SearchTypeEnum.MoveTo)
     End Sub
 
     Private Sub rdoMoveTo_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoMoveTo.CheckedChanged
-        SearchType = CType(IIf(rdoFilter.Checked, SearchTypeEnum.Filter, SearchTypeEnum.MoveTo), Integer)
+        SearchType = If(rdoFilter.Checked, SearchTypeEnum.Filter, SearchTypeEnum.MoveTo)
     End Sub
 
 #End Region
