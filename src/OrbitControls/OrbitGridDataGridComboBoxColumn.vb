@@ -134,14 +134,10 @@ Public Class DataGridComboBoxColumn : Inherits DataGridTextBoxColumn
         _RowNum = RowNum
         _Source = Source
 
-        Dim c As Control
-        Dim intSplitter As Integer
-
         ' Position the visible combobox in the same place as the underlying square.
-        c = _ColumnComboBox
-        c.Parent = MyBase.TextBox.Parent
-        c.Location = MyBase.TextBox.Location
-        c.Size = New Size(MyBase.TextBox.Size.Width, _ColumnComboBox.Size.Height)
+        _ColumnComboBox.Parent = MyBase.TextBox.Parent
+        _ColumnComboBox.Location = MyBase.TextBox.Location
+        _ColumnComboBox.Size = New Size(MyBase.TextBox.Size.Width, _ColumnComboBox.Size.Height)
         If _ColumnComboBox.Items.Count > 0 Then
             ' An empty cell defaults to the first item. On first entry this counts as an edit, so
             ' that default is written without the user choosing it.
@@ -153,14 +149,13 @@ Public Class DataGridComboBoxColumn : Inherits DataGridTextBoxColumn
             Else
                 ' FindStringExact returns -1 when the text is not in the list, which clears the
                 ' selection.
-                intSplitter = _ColumnComboBox.FindStringExact(TextBox.Text)
-                _ColumnComboBox.SelectedIndex = intSplitter
+                _ColumnComboBox.SelectedIndex = _ColumnComboBox.FindStringExact(TextBox.Text)
             End If
         End If
         MyBase.TextBox.Visible = False
-        c.Visible = True
-        c.BringToFront()
-        c.Focus()
+        _ColumnComboBox.Visible = True
+        _ColumnComboBox.BringToFront()
+        _ColumnComboBox.Focus()
         RemoveHandler Me.DataGridTableStyle.DataGrid.Scroll, AddressOf HandleScroll
         AddHandler Me.DataGridTableStyle.DataGrid.Scroll, AddressOf HandleScroll
     End Sub
@@ -210,11 +205,11 @@ Public Class DataGridComboBoxColumn : Inherits DataGridTextBoxColumn
         dv = New DataView(dv1.Table)
         max = dv.Count
         For i = 0 To max - 1
-            Dim displayValue As Object = dv.Item(i).Item(_ColumnComboBox.ValueMember)
-            If displayValue IsNot DBNull.Value Then
+            Dim keyValue As Object = dv.Item(i).Item(_ColumnComboBox.ValueMember)
+            If keyValue IsNot DBNull.Value Then
                 ' Object.Equals compares type as well as value, so an Int32 cell never matches an
                 ' Int64 key.
-                If (obj IsNot DBNull.Value) AndAlso (obj.Equals(displayValue) = True) Then
+                If (obj IsNot DBNull.Value) AndAlso (obj.Equals(keyValue) = True) Then
                     Exit For
                 End If
             End If
@@ -232,7 +227,7 @@ Public Class DataGridComboBoxColumn : Inherits DataGridTextBoxColumn
 
     Protected Overrides Sub SetColumnValueAtRow(ByVal Source As System.Windows.Forms.CurrencyManager, ByVal RowNum As Integer, ByVal Value As Object)
 
-        Dim typeName As Object = Value
+        Dim cellValue As Object = Value
         Dim dv1 As DataView = CType(_ColumnComboBox.DataSource, DataView)
         Dim i As Integer
         Dim max As Integer
@@ -243,18 +238,18 @@ Public Class DataGridComboBoxColumn : Inherits DataGridTextBoxColumn
             ' wins, so duplicate texts all map to the earliest key.
             Dim displayValue As Object = dv1.Item(i).Item(_ColumnComboBox.DisplayMember)
             If displayValue IsNot DBNull.Value Then
-                If typeName.Equals(displayValue) = True Then
+                If cellValue.Equals(displayValue) = True Then
                     Exit For
                 End If
             End If
         Next
         If i < max Then
-            typeName = dv1(i).Item(_ColumnComboBox.ValueMember)
+            cellValue = dv1(i).Item(_ColumnComboBox.ValueMember)
         Else
             ' Text with no matching row stores DBNull in the cell.
-            typeName = DBNull.Value
+            cellValue = DBNull.Value
         End If
-        MyBase.SetColumnValueAtRow(Source, RowNum, typeName)
+        MyBase.SetColumnValueAtRow(Source, RowNum, cellValue)
 
     End Sub
 
